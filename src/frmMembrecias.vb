@@ -1,0 +1,71 @@
+Public Class frmMembrecias
+    Dim dv As New DataView
+
+    Private Sub frmMembrecias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        CargarGrilla()
+    End Sub
+
+    Private Sub CargarGrilla()
+        Conectar()
+        Try
+            Dim da As New OleDb.OleDbDataAdapter("SELECT Idmen, nombre, precio FROM membrecias ORDER BY Idmen", Conexion)
+            Dim ds As New DataSet
+            da.Fill(ds)
+            dv.Table = ds.Tables(0)
+            dgvMembrecias.DataSource = dv
+            FormatoGrilla()
+        Catch ex As OleDb.OleDbException
+            MessageBox.Show(ex.ToString)
+        End Try
+        Desconectar()
+    End Sub
+
+    Private Sub FormatoGrilla()
+        With dgvMembrecias
+            .AlternatingRowsDefaultCellStyle.BackColor = SystemColors.ControlLight
+            .MultiSelect = False
+            .SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            .Columns(0).HeaderText = "Id"
+            .Columns(1).HeaderText = "Membrecia"
+            .Columns(2).HeaderText = "Precio"
+            .Columns(0).Width = 75
+            .Columns(1).Width = 300
+            .Columns(2).Width = 120
+            .Columns(2).DefaultCellStyle.Format = "0.00"
+            .Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        End With
+    End Sub
+
+    'La membrecia seleccionada pasa a los campos para editar su precio
+    Private Sub dgvMembrecias_SelectionChanged(sender As Object, e As EventArgs) Handles dgvMembrecias.SelectionChanged
+        If dgvMembrecias.CurrentRow Is Nothing Then Exit Sub
+        lblIDmembrecia.Text = dgvMembrecias.CurrentRow.Cells(0).Value.ToString
+        lblNombre.Text = dgvMembrecias.CurrentRow.Cells(1).Value.ToString
+        txtPrecio.Text = Format(dgvMembrecias.CurrentRow.Cells(2).Value, "0.00")
+    End Sub
+
+    Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
+        If lblIDmembrecia.Text = "" Then
+            MsgBox("Seleccione una Membrecia....!!!", vbInformation, ":::ObdeVio:::")
+            Exit Sub
+        End If
+        If Not IsNumeric(txtPrecio.Text) Then
+            MsgBox("Digite un precio valido....!!!", vbInformation, ":::ObdeVio:::")
+            Exit Sub
+        End If
+
+        Try
+            Conectar()
+            Comando("UPDATE membrecias SET precio=? WHERE Idmen=?", CDbl(txtPrecio.Text), CInt(lblIDmembrecia.Text)).ExecuteNonQuery()
+            Desconectar()
+            CargarGrilla()
+            MsgBox(" Precio Actualizado....!!!", vbInformation, ":::ObdeVio:::")
+        Catch ex As Exception
+            MsgBox(ex.Message, vbInformation, ":::ObdeVio:::")
+        End Try
+    End Sub
+
+    Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
+        Me.Close()
+    End Sub
+End Class
