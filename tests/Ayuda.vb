@@ -4,16 +4,18 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 
 Module Ayuda
+    Public Const Empresa = "INSERT INTO empresa (Id, Codigo, nombre_comercial, cedula, codigo_actividad) VALUES (1, 1, 'Gimnasio Vida', '3-101-555', '930101')"
+
     Public ReadOnly Property Carpeta As String
         Get
             Return ObdeVio.My.Application.Info.DirectoryPath
         End Get
     End Property
 
-    ''' <summary>Base nueva desde ObdeVio.sql con las filas dadas; Conf.txt la nombra.</summary>
+    ''' <summary>Base nueva desde ObdeVio.sql con la empresa y las filas dadas; Conf.txt la nombra.</summary>
     Public Function BaseNueva(ParamArray filas() As String) As String
         Dim archivo = Path.Combine(Path.GetTempPath(), "obdevio-" & Guid.NewGuid().ToString("N") & ".db")
-        Ejecutar(archivo, File.ReadAllText(Path.Combine(Carpeta, "ObdeVio.sql")) & String.Join(";" & vbLf, filas))
+        Ejecutar(archivo, File.ReadAllText(Path.Combine(Carpeta, "ObdeVio.sql")) & Empresa & ";" & String.Join(";" & vbLf, filas))
         File.WriteAllText(Path.Combine(Carpeta, "Conf.txt"), archivo & vbLf)
         Return archivo
     End Function
@@ -38,6 +40,11 @@ Module Ayuda
                 Return cmd.ExecuteScalar()
             End Using
         End Using
+    End Function
+
+    ''' <summary>Los valores de una fila como la grilla los muestra</summary>
+    Public Function Celdas(grilla As DataGridView, fila As Integer) As List(Of String)
+        Return grilla.Rows(fila).Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.FormattedValue)).ToList()
     End Function
 
     Public Sub DobleClick(grilla As DataGridView, fila As Integer)

@@ -2,7 +2,7 @@ Public Class InicioTests
 
     <Fact>
     Public Sub Inicio_CargaLaEmpresaYAbreLaVentana()
-        BaseNueva("INSERT INTO empresa (Id, Codigo, nombre_comercial, cedula, codigo_actividad) VALUES (1, 1, 'Gimnasio Vida', '3-101-555', '930101')")
+        BaseNueva()
         Dim d As New Dialogos
         Dim principal As New frmPrincipal
         d.Correr(Sub() principal.Show())
@@ -11,6 +11,22 @@ Public Class InicioTests
         Assert.Equal("930101", CodigoActividad)
         Assert.Empty(d.Mensajes)
         principal.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Inicio_SinEmpresaNiConfAvisaYAbreLaVentana()
+        BaseNueva("DELETE FROM empresa")
+        Dim d As New Dialogos
+        Dim principal As New frmPrincipal
+        d.Correr(Sub() principal.Show())
+        File.Delete(Path.Combine(Carpeta, "Conf.txt"))
+        Dim sinConf As New frmPrincipal
+        d.Correr(Sub() sinConf.Show())
+        Assert.True(principal.Visible AndAlso sinConf.Visible)
+        Assert.Equal({"Registro de empresa no existe....", "Registro no existe....",
+                      "El archivo de conexion a la base datos no existe!!", "Registro de empresa no existe....", "Registro no existe...."}, d.Mensajes)
+        principal.Close()
+        sinConf.Close()
     End Sub
 
 End Class
