@@ -33,6 +33,18 @@ Module Ayuda
         End Try
     End Sub
 
+    ''' <summary>Las lineas que el sustituto de Excel muestra al hacerse visible</summary>
+    Public Function Excel(accion As Action) As String()
+        Dim salida As New StringWriter, antes = Console.Out
+        Console.SetOut(salida)
+        Try
+            accion()
+        Finally
+            Console.SetOut(antes)
+        End Try
+        Return salida.ToString().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
     Public Function Ejecutar(archivo As String, sql As String) As Object
         Using cn As New SqliteConnection("Data Source=" & archivo)
             cn.Open()
@@ -46,6 +58,11 @@ Module Ayuda
     Public Function Celdas(grilla As DataGridView, fila As Integer) As List(Of String)
         Return grilla.Rows(fila).Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.FormattedValue)).ToList()
     End Function
+
+    ''' <summary>Pulsa un boton de la ventana, tambien los que el formulario tiene como Private</summary>
+    Public Sub Pulsar(f As Form, boton As String)
+        CType(f.Controls.Find(boton, True)(0), Button).PerformClick()
+    End Sub
 
     Public Sub DobleClick(grilla As DataGridView, fila As Integer)
         grilla.CurrentCell = grilla(0, fila)
