@@ -170,8 +170,9 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
+        ' SQLite names a column of a parenthesized join "Id:1" where the join repeats it; Access, "Id".
         Friend Function GetName(indice As Integer) As String
-            Return lector.GetName(indice)
+            Return Regex.Replace(lector.GetName(indice), ":\d+$", "")
         End Function
 
         Friend Function GetFieldType(indice As Integer) As Type

@@ -50,6 +50,7 @@ Public Class SociosActivosTests
         Dim base = BaseNueva("INSERT INTO socios (Idsoc, nombre) VALUES (1, 'Ana Mora'), (2, 'Luis Soto')",
                              Membrecia & "(1, 4, '" & Fecha(-31) & "', '" & Fecha(-1) & "', 20000, 0, 0, 'Pagada'), (2, 4, '" & Fecha(-30) & "', '" & Fecha(0) & "', 20000, 0, 0, 'Pagada')")
         Dim activos, inactivos, ninguno As List(Of String)
+        activos = Nothing : inactivos = Nothing : ninguno = Nothing
         Dim d As New Dialogos
         d.Luego(Of frmListaSociosActivos)(Sub(f)
                                               f.RadioButton2.Checked = True

@@ -3,7 +3,7 @@
 # printer as default. Ends with 'N passed, N failed' from the runner's own counts.
 set -uo pipefail
 cd "$(dirname "$0")/.."
-bash tests/impresora.sh
+bash impresora.sh
 dotnet build tests/ObdeVio.Tests.vbproj -nologo -v quiet || exit 1
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 cd tests/bin/Debug
