@@ -5,6 +5,7 @@ Imports System.Drawing.Printing
 ''' los encabezados de columna y las filas que caben en cada pagina.
 ''' </summary>
 Public Class DataGridViewPrinter
+    Private Const Puntos As Single = 0.72F
     Private ReadOnly grilla As DataGridView
     Private ReadOnly documento As PrintDocument
     Private ReadOnly centrar As Boolean
@@ -32,27 +33,29 @@ Public Class DataGridViewPrinter
     ''' Dibuja una pagina; devuelve True mientras queden filas para otra pagina
     ''' </summary>
     Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
+        ' Se dibuja en puntos: al imprimir, Mono ubica el texto en puntos sea cual sea la unidad.
+        ' La pagina viene en centesimas de pulgada y las columnas en pixeles, casi lo mismo.
+        g.PageUnit = GraphicsUnit.Point
         Dim pag As PageSettings = documento.DefaultPageSettings
-        Dim izquierda As Single = pag.Margins.Left
-        Dim y As Single = pag.Margins.Top
-        Dim anchoPagina As Single = pag.Bounds.Width - pag.Margins.Left - pag.Margins.Right
-        Dim fondo As Single = pag.Bounds.Height - pag.Margins.Bottom
+        Dim izquierda As Single = pag.Margins.Left * Puntos
+        Dim y As Single = pag.Margins.Top * Puntos
+        Dim anchoPagina As Single = (pag.Bounds.Width - pag.Margins.Left - pag.Margins.Right) * Puntos
+        Dim fondo As Single = (pag.Bounds.Height - pag.Margins.Bottom) * Puntos
         Dim fuente As Font = grilla.Font
         Dim fuenteEncabezado As New Font(fuente, FontStyle.Bold)
         Dim alto As Single = fuente.GetHeight(g) + 6
 
         Dim columnas = grilla.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
-        Dim anchoTabla As Single = columnas.Sum(Function(c) c.Width)
-        Dim escala As Single = Math.Min(1, anchoPagina / anchoTabla)
-        anchoTabla *= escala
+        Dim anchoTabla As Single = columnas.Sum(Function(c) c.Width) * Puntos
+        Dim escala As Single = Puntos * Math.Min(1, anchoPagina / anchoTabla)
+        anchoTabla = columnas.Sum(Function(c) c.Width) * escala
         If centrar Then izquierda += (anchoPagina - anchoTabla) / 2
 
         pagina += 1
         If conPaginas Then fondo -= alto
         If conTitulo AndAlso pagina = 1 Then
-            Dim formatoTitulo As New StringFormat With {.Alignment = StringAlignment.Center}
             Dim altoTitulo As Single = fuenteTitulo.GetHeight(g)
-            g.DrawString(titulo, fuenteTitulo, New SolidBrush(colorTitulo), New RectangleF(izquierda, y, anchoTabla, altoTitulo), formatoTitulo)
+            Escribir(g, titulo, fuenteTitulo, New SolidBrush(colorTitulo), New RectangleF(izquierda, y, anchoTabla, altoTitulo), DataGridViewContentAlignment.MiddleCenter)
             y += altoTitulo + 10
         End If
 
@@ -62,7 +65,7 @@ Public Class DataGridViewPrinter
             Dim celda As New RectangleF(x, y, col.Width * escala, alto)
             g.FillRectangle(Brushes.LightGray, celda)
             g.DrawRectangle(Pens.Black, celda.X, celda.Y, celda.Width, celda.Height)
-            g.DrawString(col.HeaderText, fuenteEncabezado, Brushes.Black, celda, Formato(DataGridViewContentAlignment.MiddleCenter))
+            Escribir(g, col.HeaderText, fuenteEncabezado, Brushes.Black, celda, DataGridViewContentAlignment.MiddleCenter)
             x += celda.Width
         Next
         y += alto
@@ -73,7 +76,7 @@ Public Class DataGridViewPrinter
             For Each col In columnas
                 Dim celda As New RectangleF(x, y, col.Width * escala, alto)
                 g.DrawRectangle(Pens.Black, celda.X, celda.Y, celda.Width, celda.Height)
-                g.DrawString(Convert.ToString(grilla.Rows(filaActual).Cells(col.Index).FormattedValue), fuente, Brushes.Black, celda, Formato(col.DefaultCellStyle.Alignment))
+                Escribir(g, Convert.ToString(grilla.Rows(filaActual).Cells(col.Index).FormattedValue), fuente, Brushes.Black, celda, col.DefaultCellStyle.Alignment)
                 x += celda.Width
             Next
             y += alto
@@ -81,7 +84,7 @@ Public Class DataGridViewPrinter
         End While
 
         If conPaginas Then
-            g.DrawString("Página " & pagina, fuente, Brushes.Black, New RectangleF(pag.Margins.Left, fondo, anchoPagina, alto), Formato(DataGridViewContentAlignment.MiddleCenter))
+            Escribir(g, "Página " & pagina, fuente, Brushes.Black, New RectangleF(pag.Margins.Left * Puntos, fondo, anchoPagina, alto), DataGridViewContentAlignment.MiddleCenter)
         End If
 
         If filaActual < grilla.Rows.Count Then Return True
@@ -91,13 +94,23 @@ Public Class DataGridViewPrinter
         Return False
     End Function
 
-    Private Shared Function Formato(ByVal alineacion As DataGridViewContentAlignment) As StringFormat
-        Dim f As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap}
+    ''' <summary>
+    ''' Texto dentro de la celda, recortado a su ancho y alineado como la columna. Se dibuja desde un
+    ''' punto: al imprimir, Mono no dibuja el texto que se le da dentro de un rectangulo.
+    ''' </summary>
+    Private Shared Sub Escribir(ByVal g As Graphics, ByVal texto As String, ByVal fuente As Font, ByVal brocha As Brush, ByVal celda As RectangleF, ByVal alineacion As DataGridViewContentAlignment)
+        celda.Inflate(-2, 0)
+        Dim ancho As Single = g.MeasureString(texto, fuente).Width
+        While ancho > celda.Width AndAlso texto.Length > 0
+            texto = texto.Substring(0, texto.Length - 1)
+            ancho = g.MeasureString(texto, fuente).Width
+        End While
+        Dim x As Single = celda.X
         If alineacion.ToString.EndsWith("Right") Then
-            f.Alignment = StringAlignment.Far
+            x = celda.Right - ancho
         ElseIf alineacion.ToString.EndsWith("Center") Then
-            f.Alignment = StringAlignment.Center
+            x += (celda.Width - ancho) / 2
         End If
-        Return f
-    End Function
+        g.DrawString(texto, fuente, brocha, x, celda.Y + (celda.Height - fuente.GetHeight(g)) / 2)
+    End Sub
 End Class

@@ -67,7 +67,13 @@ Public Class ReportesTests
         While Date.Now < limite AndAlso Not (Directory.Exists(carpeta) AndAlso Directory.GetFiles(carpeta).Length > antes)
             Threading.Thread.Sleep(200)
         End While
-        Assert.True(Directory.GetFiles(carpeta).Length > antes)
+        Threading.Thread.Sleep(1000)
+        Dim pdf = Directory.GetFiles(carpeta).OrderBy(Function(a) File.GetLastWriteTime(a)).Last()
+        Dim texto = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Assert.Contains("Reporte Activos", texto)
+        Assert.Contains("Valor", texto)
+        Assert.Contains("Activo 1" & vbLf, texto)
+        Assert.Contains("150,50", texto)
     End Sub
 
     <Fact>
