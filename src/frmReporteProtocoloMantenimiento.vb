@@ -159,7 +159,7 @@ Public Class frmReporteProtocoloMantenimiento
             Return False
         End If
 
-        MyPrintDocument.DocumentName = "Reporte Limpieza"
+        MyPrintDocument.DocumentName = "Reporte Protocolo Mantenimiento"
         MyPrintDocument.PrinterSettings = MyPrintDialog.PrinterSettings
         MyPrintDocument.DefaultPageSettings = MyPrintDialog.PrinterSettings.DefaultPageSettings
         ' Margins are in hundredths of an inch, so 10 gives 0.1 inch on each side.

@@ -117,6 +117,7 @@ Public Class Dialogos
 
     Private Sub Atender(f As Form)
         If Date.Now > limite Then Throw New TimeoutException("Nadie atendio " & f.GetType().Name)
+        If TypeOf f Is ThreadExceptionDialog Then Throw New Exception("La pantalla fallo: " & f.Controls.OfType(Of TextBox).FirstOrDefault()?.Text)
         If pasos.Count > 0 AndAlso pasos.Peek().Item1.IsInstanceOfType(f) Then
             ' Corre despues del Tick, para que el reloj siga atendiendo los dialogos que el paso abra
             Dim paso = pasos.Dequeue().Item2

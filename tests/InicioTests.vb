@@ -29,4 +29,17 @@ Public Class InicioTests
         sinConf.Close()
     End Sub
 
+    <Fact>
+    Public Sub Inicio_ConBaseInexistenteAvisaYNoLaCrea()
+        Dim archivo = Path.Combine(Path.GetTempPath(), "obdevio-no-existe.db")
+        File.WriteAllText(Path.Combine(Carpeta, "Conf.txt"), archivo & vbLf)
+        Dim d As New Dialogos
+        Dim principal As New frmPrincipal
+        d.Correr(Sub() principal.Show())
+        principal.Close()
+        Assert.False(File.Exists(archivo))
+        Assert.Contains(d.Mensajes, Function(m) m.Contains(archivo))
+        Assert.Equal({"Registro de empresa no existe....", "Registro no existe...."}, d.Mensajes.Where(Function(m) m.StartsWith("Registro")))
+    End Sub
+
 End Class
