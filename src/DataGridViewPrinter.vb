@@ -46,9 +46,9 @@ Public Class DataGridViewPrinter
         Dim alto As Single = fuente.GetHeight(g) + 6
 
         Dim columnas = grilla.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
-        Dim anchoTabla As Single = columnas.Sum(Function(c) c.Width) * Puntos
-        Dim escala As Single = Puntos * Math.Min(1, anchoPagina / anchoTabla)
-        anchoTabla = columnas.Sum(Function(c) c.Width) * escala
+        Dim anchoGrilla As Single = columnas.Sum(Function(c) c.Width)
+        Dim escala As Single = Math.Min(Puntos, anchoPagina / anchoGrilla)
+        Dim anchoTabla As Single = anchoGrilla * escala
         If centrar Then izquierda += (anchoPagina - anchoTabla) / 2
 
         pagina += 1
