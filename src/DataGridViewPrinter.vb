@@ -5,7 +5,8 @@ Imports System.Drawing.Printing
 ''' los encabezados de columna y las filas que caben en cada pagina.
 ''' </summary>
 Public Class DataGridViewPrinter
-    Private Const Puntos As Single = 0.72F
+    Private Const Puntos As Single = 0.72F 'por centesima de pulgada
+    Private Const PuntosPorPixel As Single = 0.75F
     Private ReadOnly grilla As DataGridView
     Private ReadOnly documento As PrintDocument
     Private ReadOnly centrar As Boolean
@@ -34,7 +35,7 @@ Public Class DataGridViewPrinter
     ''' </summary>
     Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
         ' Se dibuja en puntos: al imprimir, Mono ubica el texto en puntos sea cual sea la unidad.
-        ' La pagina viene en centesimas de pulgada y las columnas en pixeles, casi lo mismo.
+        ' La pagina viene en centesimas de pulgada y las columnas en pixeles.
         g.PageUnit = GraphicsUnit.Point
         Dim pag As PageSettings = documento.DefaultPageSettings
         Dim izquierda As Single = pag.Margins.Left * Puntos
@@ -47,7 +48,7 @@ Public Class DataGridViewPrinter
 
         Dim columnas = grilla.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
         Dim anchoGrilla As Single = columnas.Sum(Function(c) c.Width)
-        Dim escala As Single = Math.Min(Puntos, anchoPagina / anchoGrilla)
+        Dim escala As Single = Math.Min(PuntosPorPixel, anchoPagina / anchoGrilla)
         Dim anchoTabla As Single = anchoGrilla * escala
         If centrar Then izquierda += (anchoPagina - anchoTabla) / 2
 
@@ -99,7 +100,7 @@ Public Class DataGridViewPrinter
     ''' punto: al imprimir, Mono no dibuja el texto que se le da dentro de un rectangulo.
     ''' </summary>
     Private Shared Sub Escribir(ByVal g As Graphics, ByVal texto As String, ByVal fuente As Font, ByVal brocha As Brush, ByVal celda As RectangleF, ByVal alineacion As DataGridViewContentAlignment)
-        celda.Inflate(-2, 0)
+        celda.Inflate(-1, 0)
         Dim ancho As Single = g.MeasureString(texto, fuente).Width
         While ancho > celda.Width AndAlso texto.Length > 0
             texto = texto.Substring(0, texto.Length - 1)
