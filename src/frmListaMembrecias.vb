@@ -2,22 +2,29 @@ Public Class frmListaMembrecias
     Dim dv As New DataView
 
     Private Sub frmListaMembrecias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        CargarGrilla(dgvMembrecias, dv)
+    End Sub
+
+    ''' <summary>
+    ''' Los tipos de membrecia con su precio; frmMembrecias muestra la misma grilla
+    ''' </summary>
+    Friend Shared Sub CargarGrilla(grilla As DataGridView, dv As DataView)
         Conectar()
         Try
             Dim da As New OleDb.OleDbDataAdapter("SELECT Idmen, nombre, precio FROM membrecias ORDER BY Idmen", Conexion)
             Dim ds As New DataSet
             da.Fill(ds)
             dv.Table = ds.Tables(0)
-            dgvMembrecias.DataSource = dv
-            FormatoGrilla()
+            grilla.DataSource = dv
+            FormatoGrilla(grilla)
         Catch ex As OleDb.OleDbException
             MessageBox.Show(ex.ToString)
         End Try
         Desconectar()
     End Sub
 
-    Private Sub FormatoGrilla()
-        With dgvMembrecias
+    Private Shared Sub FormatoGrilla(grilla As DataGridView)
+        With grilla
             .AlternatingRowsDefaultCellStyle.BackColor = SystemColors.ControlLight
             .MultiSelect = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect

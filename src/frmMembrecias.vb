@@ -2,38 +2,7 @@ Public Class frmMembrecias
     Dim dv As New DataView
 
     Private Sub frmMembrecias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        CargarGrilla()
-    End Sub
-
-    Private Sub CargarGrilla()
-        Conectar()
-        Try
-            Dim da As New OleDb.OleDbDataAdapter("SELECT Idmen, nombre, precio FROM membrecias ORDER BY Idmen", Conexion)
-            Dim ds As New DataSet
-            da.Fill(ds)
-            dv.Table = ds.Tables(0)
-            dgvMembrecias.DataSource = dv
-            FormatoGrilla()
-        Catch ex As OleDb.OleDbException
-            MessageBox.Show(ex.ToString)
-        End Try
-        Desconectar()
-    End Sub
-
-    Private Sub FormatoGrilla()
-        With dgvMembrecias
-            .AlternatingRowsDefaultCellStyle.BackColor = SystemColors.ControlLight
-            .MultiSelect = False
-            .SelectionMode = DataGridViewSelectionMode.FullRowSelect
-            .Columns(0).HeaderText = "Id"
-            .Columns(1).HeaderText = "Membrecia"
-            .Columns(2).HeaderText = "Precio"
-            .Columns(0).Width = 75
-            .Columns(1).Width = 300
-            .Columns(2).Width = 120
-            .Columns(2).DefaultCellStyle.Format = "0.00"
-            .Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        End With
+        frmListaMembrecias.CargarGrilla(dgvMembrecias, dv)
     End Sub
 
     'La membrecia seleccionada pasa a los campos para editar su precio
@@ -58,7 +27,7 @@ Public Class frmMembrecias
             Conectar()
             Comando("UPDATE membrecias SET precio=? WHERE Idmen=?", CDbl(txtPrecio.Text), CInt(lblIDmembrecia.Text)).ExecuteNonQuery()
             Desconectar()
-            CargarGrilla()
+            frmListaMembrecias.CargarGrilla(dgvMembrecias, dv)
             MsgBox(" Precio Actualizado....!!!", vbInformation, ":::ObdeVio:::")
         Catch ex As Exception
             MsgBox(ex.Message, vbInformation, ":::ObdeVio:::")
