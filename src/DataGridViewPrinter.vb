@@ -5,8 +5,7 @@ Imports System.Drawing.Printing
 ''' los encabezados de columna y las filas que caben en cada pagina.
 ''' </summary>
 Public Class DataGridViewPrinter
-    Private Const Puntos As Single = 0.72F 'por centesima de pulgada
-    Private Const PuntosPorPixel As Single = 0.75F
+    Private Const PixelesPorPulgada As Single = 96
     Private ReadOnly grilla As DataGridView
     Private ReadOnly documento As PrintDocument
     Private ReadOnly centrar As Boolean
@@ -28,42 +27,58 @@ Public Class DataGridViewPrinter
         fuenteTitulo = TitleFont
         colorTitulo = TitleColor
         conPaginas = WithPaging
+        ' La vista previa de Mono deja en el documento su propio controlador, con el que otra
+        ' impresion solo volveria a la vista previa
+        documento.PrintController = New StandardPrintController()
     End Sub
 
     ''' <summary>
     ''' Dibuja una pagina; devuelve True mientras queden filas para otra pagina
     ''' </summary>
     Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
-        ' Se dibuja en puntos: al imprimir, Mono ubica el texto en puntos sea cual sea la unidad.
-        ' La pagina viene en centesimas de pulgada y las columnas en pixeles.
-        g.PageUnit = GraphicsUnit.Point
+        ' Mono no lleva el texto por PageUnit: lo ubica en unidades del dispositivo, con la fuente a su
+        ' tamaño en pixeles de pantalla, y solo la transformacion lo mueve y lo escala. Por eso la unidad
+        ' es la del dispositivo, puntos en la impresora y centesimas de pulgada en la imagen de la vista
+        ' previa, y una transformacion lleva a ella los pixeles de pantalla, los de las columnas.
+        Dim vistaPrevia As Boolean = documento.PrintController.IsPreview
+        g.PageUnit = If(vistaPrevia, GraphicsUnit.Pixel, GraphicsUnit.Point)
+        Dim aDispositivo As Single = If(vistaPrevia, 100, 72) / PixelesPorPulgada
         Dim pag As PageSettings = documento.DefaultPageSettings
-        Dim izquierda As Single = pag.Margins.Left * Puntos
-        Dim y As Single = pag.Margins.Top * Puntos
-        Dim anchoPagina As Single = (pag.Bounds.Width - pag.Margins.Left - pag.Margins.Right) * Puntos
-        Dim fondo As Single = (pag.Bounds.Height - pag.Margins.Bottom) * Puntos
         Dim fuente As Font = grilla.Font
         Dim fuenteEncabezado As New Font(fuente, FontStyle.Bold)
-        Dim alto As Single = fuente.GetHeight(g) + 6
+        Dim alto As Single = fuente.GetHeight(PixelesPorPulgada) + 6
 
+        ' La grilla, con su texto, se reduce hasta caber en el ancho de la pagina
         Dim columnas = grilla.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
         Dim anchoGrilla As Single = columnas.Sum(Function(c) c.Width)
-        Dim escala As Single = Math.Min(PuntosPorPixel, anchoPagina / anchoGrilla)
-        Dim anchoTabla As Single = anchoGrilla * escala
-        If centrar Then izquierda += (anchoPagina - anchoTabla) / 2
+        Dim centesima As Single = PixelesPorPulgada / 100 'pixeles por centesima de pulgada
+        Dim anchoPagina As Single = (pag.Bounds.Width - pag.Margins.Left - pag.Margins.Right) * centesima
+        Dim escala As Single = Math.Min(1, anchoPagina / anchoGrilla)
+        ' La imagen de la vista previa sube la fuente a pixeles enteros: la escala baja hasta que la de
+        ' la grilla los tenga, para que su texto no crezca mas que sus celdas.
+        Dim pixeles As Single = fuente.SizeInPoints / 72 * PixelesPorPulgada * aDispositivo
+        If vistaPrevia Then escala = CSng(Math.Floor(pixeles * escala) / pixeles)
+        g.ScaleTransform(aDispositivo * escala, aDispositivo * escala)
+        ' Desde aqui la pagina va en pixeles de la grilla reducida
+        centesima /= escala
+        anchoPagina /= escala
+        Dim izquierda As Single = pag.Margins.Left * centesima
+        Dim y As Single = pag.Margins.Top * centesima
+        Dim fondo As Single = (pag.Bounds.Height - pag.Margins.Bottom) * centesima
+        If centrar Then izquierda += (anchoPagina - anchoGrilla) / 2
 
         pagina += 1
         If conPaginas Then fondo -= alto
         If conTitulo AndAlso pagina = 1 Then
-            Dim altoTitulo As Single = fuenteTitulo.GetHeight(g)
-            Escribir(g, titulo, fuenteTitulo, New SolidBrush(colorTitulo), New RectangleF(izquierda, y, anchoTabla, altoTitulo), DataGridViewContentAlignment.MiddleCenter)
+            Dim altoTitulo As Single = fuenteTitulo.GetHeight(PixelesPorPulgada)
+            Escribir(g, titulo, fuenteTitulo, New SolidBrush(colorTitulo), New RectangleF(izquierda, y, anchoGrilla, altoTitulo), DataGridViewContentAlignment.MiddleCenter)
             y += altoTitulo + 10
         End If
 
         'Encabezados de columna
         Dim x As Single = izquierda
         For Each col In columnas
-            Dim celda As New RectangleF(x, y, col.Width * escala, alto)
+            Dim celda As New RectangleF(x, y, col.Width, alto)
             g.FillRectangle(Brushes.LightGray, celda)
             g.DrawRectangle(Pens.Black, celda.X, celda.Y, celda.Width, celda.Height)
             Escribir(g, col.HeaderText, fuenteEncabezado, Brushes.Black, celda, DataGridViewContentAlignment.MiddleCenter)
@@ -75,7 +90,7 @@ Public Class DataGridViewPrinter
         While filaActual < grilla.Rows.Count AndAlso y + alto <= fondo
             x = izquierda
             For Each col In columnas
-                Dim celda As New RectangleF(x, y, col.Width * escala, alto)
+                Dim celda As New RectangleF(x, y, col.Width, alto)
                 g.DrawRectangle(Pens.Black, celda.X, celda.Y, celda.Width, celda.Height)
                 Escribir(g, Convert.ToString(grilla.Rows(filaActual).Cells(col.Index).FormattedValue), fuente, Brushes.Black, celda, col.DefaultCellStyle.Alignment)
                 x += celda.Width
@@ -85,7 +100,7 @@ Public Class DataGridViewPrinter
         End While
 
         If conPaginas Then
-            Escribir(g, "Página " & pagina, fuente, Brushes.Black, New RectangleF(pag.Margins.Left * Puntos, fondo, anchoPagina, alto), DataGridViewContentAlignment.MiddleCenter)
+            Escribir(g, "Página " & pagina, fuente, Brushes.Black, New RectangleF(pag.Margins.Left * centesima, fondo, anchoPagina, alto), DataGridViewContentAlignment.MiddleCenter)
         End If
 
         If filaActual < grilla.Rows.Count Then Return True
@@ -96,8 +111,8 @@ Public Class DataGridViewPrinter
     End Function
 
     ''' <summary>
-    ''' Texto dentro de la celda, recortado a su ancho y alineado como la columna. Se dibuja desde un
-    ''' punto: al imprimir, Mono no dibuja el texto que se le da dentro de un rectangulo.
+    ''' Texto dentro de la celda, recortado a su ancho y alineado como la columna. Se recorta aqui y
+    ''' se dibuja desde un punto: al imprimir, Mono no recorta el texto que se le da en un rectangulo.
     ''' </summary>
     Private Shared Sub Escribir(ByVal g As Graphics, ByVal texto As String, ByVal fuente As Font, ByVal brocha As Brush, ByVal celda As RectangleF, ByVal alineacion As DataGridViewContentAlignment)
         celda.Inflate(-1, 0)
@@ -112,6 +127,6 @@ Public Class DataGridViewPrinter
         ElseIf alineacion.ToString.EndsWith("Center") Then
             x += (celda.Width - ancho) / 2
         End If
-        g.DrawString(texto, fuente, brocha, x, celda.Y + (celda.Height - fuente.GetHeight(g)) / 2)
+        g.DrawString(texto, fuente, brocha, x, celda.Y + (celda.Height - fuente.GetHeight(PixelesPorPulgada)) / 2)
     End Sub
 End Class
