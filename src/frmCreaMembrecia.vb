@@ -92,6 +92,7 @@ Public Class frmCreaMembrecia
             MsgBox(" Registrada....!!!", vbInformation, ":::ObdeVio:::")
 
         Catch ex As Exception
+            Desconectar()
             MsgBox(ex, vbInformation, ":::ObdeVio:::")
 
         End Try

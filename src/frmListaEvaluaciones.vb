@@ -10,9 +10,9 @@ Public Class frmListaEvaluaciones
     Private Sub frmListaEvaluaciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Quitar el Boton Cerrar
         Dim handleVentana = GetSystemMenu(Me.Handle, 0)
-        ' The result is not checked. If the removal fails, the form still opens with its close
-        ' button.
-        Dim Resultado = RemoveMenu(handleVentana, 1, 1024)
+        ' Removes the Close command (&HF060, SC_CLOSE; flags 0, MF_BYCOMMAND). The result is not
+        ' checked. If the removal fails, the form still opens with its close button.
+        Dim Resultado = RemoveMenu(handleVentana, &HF060, 0)
     End Sub
 
     Private Sub btnBuscarSocio_Click(sender As Object, e As EventArgs) Handles btnBuscarSocio.Click
@@ -43,12 +43,12 @@ Public Class frmListaEvaluaciones
             ' replaces the previous member's rows in the grid.
             dv.Table = objDataSet.Tables(0)
             dgvEvaluaciones.DataSource = dv
+            ' Formatting must come after binding, because the grid's columns are only generated when
+            ' DataSource is set.
+            FormatoGrilla()
         Catch ex As OleDb.OleDbException
             MessageBox.Show(ex.ToString)
         End Try
-        ' Formatting must come after binding, because the grid's columns are only generated when
-        ' DataSource is set.
-        FormatoGrilla()
         Desconectar()
     End Sub
     ''' <summary>
@@ -289,6 +289,7 @@ Public Class frmListaEvaluaciones
             xlWb = Nothing
             xlApp = Nothing
         Catch ex As Exception
+            xlApp.Quit()
             MsgBox(ex.Message, vbCritical, "Error al exportar a Excel")
         End Try
     End Sub

@@ -15,9 +15,9 @@ Public Class frmListaSociosActivos
 
         'Remove close button 
         Dim hMenu As Integer = GetSystemMenu(Me.Handle, 0)
-        ' &H400 makes nPosition a zero-based menu position rather than a command id, so this
-        ' removes the second entry of the window's system menu; btnSalir is then the way out.
-        Dim Result As Integer = RemoveMenu(hMenu, 1, &H400)  ' &H400 = 1024
+        ' Flags 0 (MF_BYCOMMAND) make nPosition a command id rather than a menu position, so this
+        ' removes the Close entry (SC_CLOSE) of the window's system menu; btnSalir is then the way out.
+        Dim Result As Integer = RemoveMenu(hMenu, &HF060, 0)  ' &HF060 = SC_CLOSE
 
 
     End Sub

@@ -23,9 +23,9 @@ Public Class frmReporteActivos
         Dim windowHandle, systemMenu, removeItem As Integer
         windowHandle = CInt(Me.Handle)
         systemMenu = GetSystemMenu(windowHandle, False)
-        ' &H400 is MF_BYPOSITION, so this removes the entry at zero-based position 1 of the
-        ' window's system menu, whatever that entry is.
-        removeItem = RemoveMenu(systemMenu, 1, &H400)
+        ' &HF060 is SC_CLOSE and flags 0 is MF_BYCOMMAND, so this removes the Close entry of the
+        ' window's system menu, wherever it stands.
+        removeItem = RemoveMenu(systemMenu, &HF060, 0)
     End Sub
 
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
@@ -39,13 +39,13 @@ Public Class frmReporteActivos
             ' to them.
             dv.Table = ds.Tables(0)
             dgvDatos.DataSource = dv
+            ' FormatoGrilla and SumarTotal index columns 0 to 2, so they depend on the SELECT keeping
+            ' Id, nombre and valor in that order.
+            FormatoGrilla()
         Catch ex1 As OleDbException
             MessageBox.Show(ex1.ToString)
         End Try
         Desconectar()
-        ' FormatoGrilla and SumarTotal index columns 0 to 2, so they depend on the SELECT keeping
-        ' Id, nombre and valor in that order.
-        FormatoGrilla()
         SumarTotal()
     End Sub
 
@@ -130,6 +130,7 @@ Public Class frmReporteActivos
             libros_trabajo = Nothing
             aplicacion = Nothing
         Catch ex As Exception
+            aplicacion.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.ApplicationModal + MsgBoxStyle.OkOnly, "Error al exportar a Excel")
         End Try
     End Sub

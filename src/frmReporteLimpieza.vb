@@ -12,10 +12,10 @@ Public Class frmReporteLimpieza
         Dim hMenu As Integer
         Dim nCount As Integer
         hMenu = GetSystemMenu(Me.Handle, 0)
-        ' Removes the system-menu item at zero-based position 1; &H400 (MF_BYPOSITION) makes the
-        ' second argument a position, not a command id. Passing 0 to GetSystemMenu edits this
+        ' Removes the Close command (&HF060, SC_CLOSE); flags 0 (MF_BYCOMMAND) make the second
+        ' argument a command id, not a position. Passing 0 to GetSystemMenu edits this
         ' window's copy of the menu. The return value is not checked.
-        nCount = RemoveMenu(hMenu, 1, &H400)
+        nCount = RemoveMenu(hMenu, &HF060, 0)
     End Sub
 
     Private Sub FormatearElDatagrid()
@@ -62,9 +62,9 @@ Public Class frmReporteLimpieza
                                             FROM usuarios INNER JOIN (empleados INNER JOIN limpieza ON empleados.Id = limpieza.responsable) ON usuarios.Iduser = limpieza.supervisa
                                             WHERE (limpieza.fecha) Between ? And ?", Conexion)
             ' OleDb parameters are bound by position, not by name, so these two Add calls must
-            ' stay in the same order as the ? marks. The lower bound is 01:00 of the start day, so
-            ' rows stamped between midnight and 01:00 on that day are not returned.
-            daNuevo.SelectCommand.Parameters.Add("@inicio", OleDb.OleDbType.Date).Value = datInicio.Value.Date.AddHours(1)
+            ' stay in the same order as the ? marks. The lower bound is midnight of the start day, so
+            ' rows saved with no time of day on that day are returned.
+            daNuevo.SelectCommand.Parameters.Add("@inicio", OleDb.OleDbType.Date).Value = datInicio.Value.Date
             ' Ending at 23:59:59 takes in rows with a time anywhere on the end day, e.g. 15/03 at
             ' 18:30 when the range ends on 15/03.
             daNuevo.SelectCommand.Parameters.Add("@final", OleDb.OleDbType.Date).Value = datFinal.Value.Date.Add(New TimeSpan(23, 59, 59))
@@ -74,11 +74,11 @@ Public Class frmReporteLimpieza
             ' and only its table changes.
             dv.Table = dsNuevo.Tables(0)
             Me.dgvDatos.DataSource = dv
+            ' Assumes the grid holds the ten query columns, one of them named fecha.
+            FormatearElDatagrid()
         Catch ex As OleDb.OleDbException
             MessageBox.Show(ex.ToString)
         End Try
-        ' Assumes the grid holds the ten query columns, one of them named fecha.
-        FormatearElDatagrid()
         Desconectar()
     End Sub
 
@@ -210,6 +210,7 @@ Public Class frmReporteLimpieza
             objlibro = Nothing
             objApp = Nothing
         Catch ex As Exception
+            objApp.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
         End Try
     End Sub

@@ -12,9 +12,9 @@ Public Class frmReporteProtocoloMantenimiento
         Dim hMenu As Integer
         Dim X As Integer
         hMenu = GetSystemMenu(Me.Handle, 0) 'Obtenemos el manejador del menú sistema
-        ' The 1024 flag makes the second argument a position in the system menu rather than a
-        ' command id, so index 1 is counted from the top.
-        X = RemoveMenu(hMenu, 1, 1024) 'Quitamos la opción cerrar (Alt + F4)
+        ' The 0 flag makes the second argument a command id rather than a position in the system
+        ' menu, so &HF060 (SC_CLOSE) is the Close entry.
+        X = RemoveMenu(hMenu, &HF060, 0) 'Quitamos la opción cerrar (Alt + F4)
     End Sub
 
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
@@ -37,13 +37,13 @@ Public Class frmReporteProtocoloMantenimiento
             da.Fill(ds)
             dv.Table = ds.Tables(0)
             dgvDatos.DataSource = dv
-            Desconectar()
+            'Funcion para formatear las columnas del Datagrid
+            FormatearElDatagrid()
         Catch ex As OleDb.OleDbException
             MessageBox.Show(ex.ToString)
 
         End Try
-        'Funcion para formatear las columnas del Datagrid
-        FormatearElDatagrid()
+        Desconectar()
     End Sub
 
     ''' <summary>
@@ -247,6 +247,7 @@ Public Class frmReporteProtocoloMantenimiento
 
 
         Catch ex As Exception
+            appxls.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel")
         End Try
     End Sub

@@ -30,6 +30,11 @@ Namespace Global.Microsoft.Office.Interop.Excel
                 Next
             End Set
         End Property
+
+        ' Closes the workbooks without showing them
+        Public Sub Quit()
+            Workbooks.Lista.Clear()
+        End Sub
     End Class
 
     Public Class Workbooks

@@ -5,7 +5,7 @@ Public Class ReportesTests
     Const Activos = "WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 150) INSERT INTO activos (nombre, valor) SELECT 'Activo ' || i, i + 0.5 FROM n"
     Const Limpieza = "INSERT INTO empleados (Id, nombre) VALUES (1, 'Pedro'); INSERT INTO usuarios (Iduser, nombre) VALUES (1, 'Sofia');
         INSERT INTO limpieza (Fecha, superficie, desinfectante, cantidad, concentracion, responsable, supervisa, observaciones, firma) VALUES
-        ('2024-02-29 10:00:00', 'Antes', 'Cloro', '1', '5%', 1, 1, '', 'PS'), ('2024-03-01 10:00:00', 'Pesas', 'Cloro', '1', '5%', 1, 1, 'ok', 'PS'),
+        ('2024-02-29 10:00:00', 'Antes', 'Cloro', '1', '5%', 1, 1, '', 'PS'), ('2024-03-01 00:00:00', 'Pesas', 'Cloro', '1', '5%', 1, 1, 'ok', 'PS'),
         ('2024-03-15 18:30:00', 'Duchas', 'Alcohol', '2', '70%', 1, 1, '', 'PS'), ('2024-03-16 08:00:00', 'Despues', 'Cloro', '1', '5%', 1, 1, '', 'PS')"
     Const Protocolo = "INSERT INTO protocolo_mantenimiento (semana, Fecha, lunes, martes, miercoles, jueves, viernes, sabado, domingo) VALUES
         ('S0', '2024-02-29 00:00:00', 'x', '', '', '', '', '', ''), ('S1', '2024-03-01 00:00:00', 'x', 'x', '', '', '', '', ''),
@@ -124,6 +124,19 @@ Public Class ReportesTests
         Reporte(Of frmReporteLimpieza)(Function(p) p.mnuReporteLimpieza, Nothing, New Dialogos,
                                        Sub(f, g) filas.AddRange(g.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", Celdas(g, r.Index)))))
         Assert.Equal({"2|01/03/2024|Pesas|Cloro|1|5%|Pedro|Sofia|ok|PS", "3|15/03/2024|Duchas|Alcohol|2|70%|Pedro|Sofia||PS"}, filas)
+    End Sub
+
+    ' Sin su tabla la consulta falla: cada reporte muestra el error, sigue abierto y cierra la conexion
+    <Fact>
+    Public Sub Reportes_BuscarConLaConsultaFallidaAvisaYCierraLaConexion()
+        BaseNueva("DROP TABLE activos", "DROP TABLE limpieza", "DROP TABLE protocolo_mantenimiento")
+        Dim d As New Dialogos, estados As New List(Of ConnectionState)
+        Reporte(Of frmReporteActivos)(Function(p) p.mnuReporteActivos, Nothing, d, Sub(f, g) estados.Add(Conexion.State))
+        Reporte(Of frmReporteLimpieza)(Function(p) p.mnuReporteLimpieza, Nothing, d, Sub(f, g) estados.Add(Conexion.State))
+        Reporte(Of frmReporteProtocoloMantenimiento)(Function(p) p.mnuReporteProtocolo, Nothing, d, Sub(f, g) estados.Add(Conexion.State))
+        Assert.Equal(3, d.Mensajes.Count)
+        Assert.All(d.Mensajes, Sub(m) Assert.Contains("OleDbException", m))
+        Assert.Equal(Enumerable.Repeat(ConnectionState.Closed, 3), estados)
     End Sub
 
     <Fact>
