@@ -30,6 +30,7 @@ Public Class frmMembrecias
             frmListaMembrecias.CargarGrilla(dgvMembrecias, dv)
             MsgBox(" Precio Actualizado....!!!", vbInformation, ":::ObdeVio:::")
         Catch ex As Exception
+            Desconectar()
             MsgBox(ex.Message, vbInformation, ":::ObdeVio:::")
         End Try
     End Sub

@@ -43,6 +43,7 @@ Public Class frmPagoMembrecia
             MsgBox(" Pago Registrado....!!!", vbInformation, ":::ObdeVio:::")
             Me.Close()
         Catch ex As Exception
+            Desconectar()
             MsgBox(ex.Message, vbInformation, ":::ObdeVio:::")
         End Try
     End Sub
